@@ -190,8 +190,8 @@ Process_Fields_Error:
                     Exit Sub
                 Else
                     ' Each property type gets a blank of its own kind: an empty string for
-                    ' text-like types, 0 for currency, and dNoneDate for dates. Types not listed
-                    ' keep their value.
+                    ' text-like types, 0 for currency, number and percent, and dNoneDate for
+                    ' dates. Types not listed keep their value.
                     Select Case oUsrResponse.Type  '2.0.1 was Find.Type
                         Case Microsoft.Office.Interop.Outlook.OlUserPropertyType.olCombination
                             oUsrResponse.Value = ""
@@ -206,9 +206,9 @@ Process_Fields_Error:
                         Case Microsoft.Office.Interop.Outlook.OlUserPropertyType.olKeywords
                             oUsrResponse.Value = ""
                         Case Microsoft.Office.Interop.Outlook.OlUserPropertyType.olNumber
-                            oUsrResponse.Value = dNoneDate
+                            oUsrResponse.Value = 0
                         Case Microsoft.Office.Interop.Outlook.OlUserPropertyType.olPercent
-                            oUsrResponse.Value = dNoneDate
+                            oUsrResponse.Value = 0
                         Case Microsoft.Office.Interop.Outlook.OlUserPropertyType.olText
                             oUsrResponse.Value = ""
                     End Select
