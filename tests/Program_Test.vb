@@ -20,8 +20,6 @@ Public MustInherit Class Program_Test
     <SetUp>
     Public Sub Start_Fresh()
         Registry.CurrentUser.DeleteSubKeyTree("Software", False)
-        ' A new process would start without Outlook: the program's own global is cleared.
-        GetType(frmMain).Assembly.GetType("Data_Fields_Manager_For_Outlook.GlobalVariables").GetField("gOutlookApplication").SetValue(Nothing, Nothing)
         Dim Work_Folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())).FullName
         Store_Path = Path.Combine(Work_Folder, "store.xml")
         File.Copy(Path.Combine(TestContext.CurrentContext.TestDirectory, "..", "..", "..", "..", "stubs", "Outlook", "sample-store.xml"), Store_Path)
@@ -44,6 +42,8 @@ Public MustInherit Class Program_Test
     End Sub
 
     Protected Sub Start_Program()
+        ' A new process starts without Outlook: the program's own global is cleared.
+        GetType(frmMain).Assembly.GetType("Data_Fields_Manager_For_Outlook.GlobalVariables").GetField("gOutlookApplication").SetValue(Nothing, Nothing)
         Main = New frmMain()
         Main.Show()
         Application.DoEvents()
@@ -88,9 +88,11 @@ Public MustInherit Class Program_Test
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Selects the item of that text in the named list view, as a click would.</summary>
+    ''' <summary>Selects the item of that text in the named list view alone, as a click would.</summary>
     Protected Sub Pick(ByVal List_Name As String, ByVal Text As String, Optional ByVal Owner As Form = Nothing)
-        Find(Of ListView)(List_Name, Owner).Items.Cast(Of ListViewItem).First(Function(Item) Item.Text = Text).Selected = True
+        Dim List = Find(Of ListView)(List_Name, Owner)
+        List.SelectedItems.Clear()
+        List.Items.Cast(Of ListViewItem).First(Function(Item) Item.Text = Text).Selected = True
         Application.DoEvents()
     End Sub
 
