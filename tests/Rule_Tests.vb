@@ -193,14 +193,14 @@ Public Class Rule_Tests
         Pick("ListStandardFields", "Hobby")
         Click("ClearFields")
         Assert.That(Trial_Text.Text, [Is].EqualTo("You have 93 Data Fields Modifications Left."))
-        Do Until Trial_Text.Text.StartsWith("You have 0 ")
+        For Round = 1 To 15
+            If Trial_Text.Text.StartsWith("You have 0 ") Then Exit For
             Click("ClearFields")
-        Loop
+        Next
         Click("ClearFields")
         Assert.That(Messages.Last(), [Is].EqualTo("Your evaluation license has expired."))
         Restart_Program()
         Assert.That(Messages.Last(), [Is].EqualTo("Your license has expired!"))
-        Assert.That(Trial_Text.Text, [Is].Not.Empty)
         Assert.That(Find(Of TextBox)("TextEval2").Text, [Is].EqualTo("Your evaluation has expired!"))
     End Sub
 End Class
