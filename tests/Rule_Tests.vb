@@ -59,27 +59,20 @@ Public Class Rule_Tests
     End Sub
 
     <Test>
-    Public Sub Copy_Overwrites_Only_When_Allowed()
+    Public Sub Copy_Overwriting_In_All_Four_Combinations()
         Start_With_Contacts()
         Find(Of CheckBox)("chkCopyOnlyToEmpty").Checked = False
         Pick("ListStandardFields", "CompanyName")
         Pick("ListViewDestinationField", "Department")
         Click("CopyField")
         Assert.That(Field_Values("Department"), [Is].EqualTo(Field_Values("CompanyName")))
-    End Sub
-
-    <Test>
-    Public Sub Copy_Between_Standard_And_User_Fields()
-        Start_With_Contacts()
-        Find(Of CheckBox)("chkCopyOnlyToEmpty").Checked = False
-        Pick("ListStandardFields", "CompanyName")
         Pick("ListViewDestinationField", "Region")
         Click("CopyField")
         Assert.That(User_Values("Region"), [Is].EqualTo(Field_Values("CompanyName")))
         Pick("ListUserDefinedFields", "Score")
         Pick("ListViewDestinationField", "Department")
         Click("CopyField")
-        Assert.That(Field_Values("Department"), [Is].EqualTo({"42", "7", "", "99", "", "Research and Development", ""}))
+        Assert.That(Field_Values("Department"), [Is].EqualTo({"42", "7", "", "99", "Umbrella Ltd", "", "Acme Corporation"}))
         Pick("ListViewDestinationField", "Budget")
         Click("CopyField")
         Assert.That(User_Values("Budget"), [Is].EqualTo({"42", "7", Nothing, "99", Nothing, Nothing, "0"}))
