@@ -304,7 +304,7 @@ Module OutlookProcessingRoutines
 			Case "Home2TelephoneNumber"
 				Get_Outlook_Standard_Field = OutlookContactItem.Home2TelephoneNumber
 			Case "HomeAddress"
-				Get_Outlook_Standard_Field = OutlookContactItem.HomeAddressStreet
+				Get_Outlook_Standard_Field = OutlookContactItem.HomeAddress
 			Case "HomeAddressCity"
 				Get_Outlook_Standard_Field = OutlookContactItem.HomeAddressCity
 			Case "HomeAddressCountry"

@@ -92,18 +92,18 @@ Friend Module RegistryRoutines
 
     '------------------------------ Code to improve registry code (not use so much global parameters!)-----------------------
     Public Function regDoes_Key_Exist(ByVal lngRootKey As Integer, ByVal strRegKeyPath As String) As Boolean
-        ' lngRootKey is not consulted. strRegKeyPath is looked up as a value name directly on the
-        ' HKEY_CURRENT_USER root, not opened as a subkey.
+        ' lngRootKey is not consulted. strRegKeyPath is opened as a subkey of HKEY_CURRENT_USER.
         Dim objTestforFailure As Object
         Dim My_Main_Registry_Key As Microsoft.Win32.RegistryKey
 
         My_Main_Registry_Key = Microsoft.Win32.Registry.CurrentUser
         Try
-            objTestforFailure = My_Main_Registry_Key.GetValue(strRegKeyPath)
+            objTestforFailure = My_Main_Registry_Key.OpenSubKey(strRegKeyPath)
             If objTestforFailure Is Nothing Then
                 regDoes_Key_Exist = False
                 Exit Function
             Else
+                objTestforFailure.Close()
                 regDoes_Key_Exist = True
             End If
         Catch ex As Exception
@@ -132,6 +132,7 @@ Friend Module RegistryRoutines
                 Exit Function
             End If
             objReadRawRegistry = My_Sub_Registry_Key.GetValue(strRegSubKey)
+            My_Sub_Registry_Key.Close()
 
             If objReadRawRegistry Is Nothing Then
                 'No KEY IS PRESENT SINCE ITEM IS NOT FOUND!
@@ -160,6 +161,7 @@ Friend Module RegistryRoutines
         Try
             My_Main_Registry_Key = My_Main_Registry_Key.CreateSubKey(strRegKeyPath)
             My_Main_Registry_Key.SetValue(strRegSubKey, varRegData)
+            My_Main_Registry_Key.Close()
         Catch ex As Exception
             MsgBox("Error on Create_Key_Value: " & ex.Message)
         End Try
@@ -285,6 +287,7 @@ Registry_Error:
             ' If the key is absent, OpenSubKey gives Nothing and this call throws; the Catch below
             ' turns that into a result of 0.
             varACT_Version_Data = My_ACT_Version_Registry_Key.GetValue("LastAppliedUpdateVersion")
+            My_ACT_Version_Registry_Key.Close()
 
             If varACT_Version_Data Is Nothing Then
                 Return 0

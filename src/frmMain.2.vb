@@ -171,7 +171,7 @@ Button1_Click_Error:
         If System.IO.File.Exists(strMy_Reseller_Info) Then
 
             ' File number 1 is fixed, so it must not already be open when this runs; FileClose
-            ' releases it right after the single LineInput.
+            ' releases it right after the single LineInput, or in Form_Load_Error when that fails.
             FileOpen(1, strMy_Reseller_Info, OpenMode.Input)
             strData = LineInput(1)
             FileClose(1)
@@ -367,6 +367,7 @@ Form_Load_Exit:
 ' the failure.
 Form_Load_Error:
         MsgBox("Error on form load. Error: " & Err.Description)
+        FileClose(1)
         Resume Form_Load_Exit
 
     End Sub

@@ -220,10 +220,9 @@ SkipThisProperty:
                     Next
                 End If
                 ' The counter is tested after the item is processed, so the loop stops once the
-                ' count exceeds the cap. With a cap of 3 on a 10-item folder, items 1 to 4 are
-                ' read and the exit comes when the count reaches 4. When the cap equals the folder
-                ' size, the loop simply runs out of items.
-                If iCountItemsInFolder > iTotalNumberOfItemsToAnalyze Then
+                ' count reaches the cap. With a cap of 3 on a 10-item folder, items 1 to 3 are
+                ' read.
+                If iCountItemsInFolder >= iTotalNumberOfItemsToAnalyze Then
                     Exit For
                 End If
             Next

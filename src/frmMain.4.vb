@@ -15,7 +15,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub Process_Fields(ByVal strFieldName As String, ByVal strUserPropertyFlag As String, ByVal iProcessType As Integer)
         On Error GoTo Process_Fields_Error
-        Dim oContact As ContactItem
+        Dim oContact As Object
         Dim iTotalCounter, iAnswer As Integer
         Dim bolStepTrigger As Boolean
         Dim strSelectedField As String

@@ -39,11 +39,10 @@ Partial Public Class frmMain
                     ' back unset counts as empty, just like an empty string.
                     Is_Standard_Field_Empty = True
                 End If
-            ' Len is applied to whatever value the property returns, not only to strings. For a
-            ' value that is not text, the outcome depends on how Len measures that type rather
-            ' than on what the value means.
+            ' Len measures only text. The dates are empty when they hold dNoneDate, Gender when it
+            ' is 0 (unspecified) and Journal when it is False.
             Case "Anniversary"
-                If Len(OutlookContactItem.Anniversary) > 0 Then
+                If OutlookContactItem.Anniversary <> dNoneDate Then
                     Is_Standard_Field_Empty = False
                 Else
                     Is_Standard_Field_Empty = True
@@ -69,7 +68,7 @@ Partial Public Class frmMain
                     Is_Standard_Field_Empty = True
                 End If
             Case "Birthday"
-                If Len(OutlookContactItem.Birthday) > 0 Then
+                If OutlookContactItem.Birthday <> dNoneDate Then
                     Is_Standard_Field_Empty = False
                 Else
                     Is_Standard_Field_Empty = True
@@ -269,7 +268,7 @@ Partial Public Class frmMain
                     Is_Standard_Field_Empty = True
                 End If
             Case "Gender"
-                If Len(OutlookContactItem.Gender) > 0 Then
+                If OutlookContactItem.Gender <> 0 Then
                     Is_Standard_Field_Empty = False
                 Else
                     Is_Standard_Field_Empty = True
@@ -379,7 +378,7 @@ Partial Public Class frmMain
                     Is_Standard_Field_Empty = True
                 End If
             Case "Journal"
-                If Len(OutlookContactItem.Journal) > 0 Then
+                If OutlookContactItem.Journal Then
                     Is_Standard_Field_Empty = False
                 Else
                     Is_Standard_Field_Empty = True

@@ -173,9 +173,7 @@ Partial Public Class frmMain
             Case "GovernmentIDNumber" : OutlookContactItem.GovernmentIDNumber = strFieldValue
             Case "Hobby" : OutlookContactItem.Hobby = strFieldValue
             Case "Home2TelephoneNumber" : OutlookContactItem.Home2TelephoneNumber = strFieldValue
-            ' The HomeAddress name writes the HomeAddressStreet property, so HomeAddress and
-            ' HomeAddressStreet both set the same field.
-            Case "HomeAddress" : OutlookContactItem.HomeAddressStreet = strFieldValue
+            Case "HomeAddress" : OutlookContactItem.HomeAddress = strFieldValue
             Case "HomeAddressCity" : OutlookContactItem.HomeAddressCity = strFieldValue
             Case "HomeAddressCountry" : OutlookContactItem.HomeAddressCountry = strFieldValue
             Case "HomeAddressPostalCode" : OutlookContactItem.HomeAddressPostalCode = strFieldValue
@@ -248,6 +246,7 @@ Partial Public Class frmMain
         Else
             OutlookContactItem.Save()
         End If
+        Set_Outlook_Field = True
 
         ' Turns the handler off before the normal exit, so execution falls through to the exit
         ' label as a plain return.
@@ -257,7 +256,7 @@ exit_Renamed:
 err_Renamed:
         ' The flag picks whose FullName names the contact in the message, matching the object that
         ' was being written when the error occurred.
-        If blnUseRedemption = True Then
+        If blnUseRedemption = True And Not (Redemption_Contact Is Nothing) Then
             MsgBox("Error on Set_Outlook_Field. Contact: " & Redemption_Contact.FullName & " error: " & Err.Description)
         Else
             MsgBox("Error on Set_Outlook_Field. Contact: " & OutlookContactItem.FullName & " error: " & Err.Description)

@@ -573,7 +573,7 @@ ExitSub:
 ErrorHandler:
         ' The message names the contact being processed when the error occurred, along with the
         ' step in strModuleName.
-        MsgBox("Error " & strModuleName & " on pasting into field on contact. " & varItem.FullName & ". Description: " & Err.Description)
+        MsgBox("Error " & strModuleName & " on pasting into field on contact. " & If(varItem Is Nothing, "", varItem.FullName) & ". Description: " & Err.Description)
         Resume ExitSub
     End Sub
 

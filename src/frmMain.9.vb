@@ -94,8 +94,8 @@ Partial Public Class frmMain
             ' first.
             strTempConversationTopic = Get_Outlook_Standard_Field("LastName", objTempContactItem)
             ' Get_Remainder drops the last word of the full name, so "John Paul Smith" yields
-            ' "John Paul".
-            strTempRemainder = Get_Remainder(strTempFullName)
+            ' "John Paul". A full name that is the last name alone leaves no remainder.
+            If strTempFullName = strTempLastName Then strTempRemainder = "" Else strTempRemainder = Get_Remainder(strTempFullName)
 
             Select Case ComboFileContactAs.Text
                 Case "Company"
@@ -169,7 +169,7 @@ Partial Public Class frmMain
                     ElseIf Len(strTempLastName) <> 0 And Len(strTempFirstName) <> 0 Then
                         strFileAs = strTempLastName.ToString & ", " & strTempFirstName.ToString & " (" & strTempCompany.ToString & ")"
                     ElseIf Len(strTempLastName.ToString) <> 0 Then
-                        strFileAs = strTempLastName.ToString & ",  (" & strTempCompany.ToString & ")"
+                        strFileAs = strTempLastName.ToString & " (" & strTempCompany.ToString & ")"
                     Else
                         strFileAs = strTempFirstName.ToString & " (" & strTempCompany.ToString & ")"
                     End If

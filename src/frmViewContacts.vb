@@ -23,8 +23,8 @@ Public Class frmViewContacts
     Dim oMyContact As Object
 
     Private Sub frmViewContacts_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Any runtime error in Load jumps to Error_Processing, which resumes at Exit_Processing
-        ' and leaves the form open with whatever was filled so far, without a message.
+        ' Any runtime error in Load jumps to Error_Processing, which shows it and resumes at
+        ' Exit_Processing, leaving the form open with whatever was filled so far.
         On Error GoTo Error_Processing
 
 		Dim itmX As ListViewItem, itmSubItemX As ListViewItem
@@ -90,6 +90,7 @@ Exit_Processing:
 		Exit Sub
 
 Error_Processing:
+		MsgBox("Error on View Contacts. Error: " & Err.Description)
 		Resume Exit_Processing
     End Sub
 

@@ -34,6 +34,7 @@ Public Class Job_Tests
 
     <Test>
     Public Sub Clear_A_Field()
+        Change_Store(Sub(Folder) Folder.AddFirst(<DistList/>))
         Start_With_Contacts()
         Pick("ListStandardFields", "JobTitle")
         Click("ClearFields")
@@ -106,6 +107,10 @@ Public Class Job_Tests
         Type_Into("txtPasteData", "Chess")
         Click("Button2")
         Assert.That(Field_Values("Hobby"), Has.All.EqualTo("Chess"))
+        Answers.Enqueue("Cancel")
+        Click("Button1")
+        Click("Button2")
+        Assert.That(Messages, Has.Some.StartsWith("Error OucPA on pasting into field on contact. . Description: "))
     End Sub
 
     <Test>

@@ -61,6 +61,13 @@ Public MustInherit Class Program_Test
         Click("Button1")
     End Sub
 
+    ''' <summary>Changes the "Contacts" folder of the store file before the program reads it.</summary>
+    Protected Sub Change_Store(ByVal Change As Action(Of XElement))
+        Dim Store = XDocument.Load(Store_Path)
+        Change(Store.Root.Element("Folder"))
+        Store.Save(Store_Path)
+    End Sub
+
     Protected Function Find(Of T As Control)(ByVal Name As String, Optional ByVal Owner As Form = Nothing) As T
         Return CType((If(Owner, Main)).Controls.Find(Name, True)(0), T)
     End Function

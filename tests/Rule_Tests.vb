@@ -80,6 +80,38 @@ Public Class Rule_Tests
     End Sub
 
     <Test>
+    Public Sub Copy_Into_Empty_Dates_And_Gender()
+        Change_Store(Sub(Folder)
+                         Folder.Elements("Contact")(0).Add(<Gender>1</Gender>)
+                         Folder.Elements("Contact")(1).Add(<Anniversary>2001-06-30 00:00:00</Anniversary>, <User1>2</User1>)
+                     End Sub)
+        Start_With_Contacts()
+        For Each Source_And_Destination In {({"Anniversary", "Birthday"}), ({"Birthday", "Anniversary"}), ({"User1", "Gender"})}
+            Pick("ListStandardFields", Source_And_Destination(0))
+            Pick("ListViewDestinationField", Source_And_Destination(1))
+            Click("CopyField")
+        Next
+        Assert.That(Field_Values("Birthday").Take(2), [Is].EqualTo({"1970-05-17 00:00:00", "2001-06-30 00:00:00"}))
+        Assert.That(Field_Values("Anniversary").Take(2), [Is].EqualTo({"1970-05-17 00:00:00", "2001-06-30 00:00:00"}))
+        Assert.That(Field_Values("Gender").Take(3), [Is].EqualTo({"1", "2", "0"}))
+    End Sub
+
+    <Test>
+    Public Sub Home_Address_Is_Read_And_Written_Whole()
+        Change_Store(Sub(Folder) Folder.Elements("Contact")(2).Add(<HomeAddress>1 Elm Road, Capital City</HomeAddress>))
+        Start_With_Contacts()
+        Pick("ListStandardFields", "HomeAddress")
+        Pick("ListViewDestinationField", "MailingAddress")
+        Click("CopyField")
+        Pick("ListStandardFields", "CompanyName")
+        Pick("ListViewDestinationField", "HomeAddress")
+        Click("CopyField")
+        Assert.That(Field_Values("MailingAddress")(2), [Is].EqualTo("1 Elm Road, Capital City"))
+        Assert.That(Field_Values("HomeAddress").Take(3), [Is].EqualTo({"Acme Corporation", "Globex", "1 Elm Road, Capital City"}))
+        Assert.That(Field_Values("HomeAddressStreet"), Has.All.Empty)
+    End Sub
+
+    <Test>
     Public Sub Copy_Into_Empty_User_Fields_Only()
         Start_With_Contacts()
         Pick("ListUserDefinedFields", "Score")
@@ -113,7 +145,7 @@ Public Class Rule_Tests
         Assert.That(Field_Values("FileAs"), [Is].EqualTo({"(Acme Corporation) Smith, John", "(Globex) Jones, Mary", "Ann", "(Initech) Brown", "(Umbrella Ltd) ", "berg, peter", "(Acme Corporation) Garcia, Carlos"}))
         Layout.Text = "Last, Remainder - Company"
         Click("ChangeFileAs")
-        Assert.That(Field_Values("FileAs"), [Is].EqualTo({"Smith, John Paul - Acme Corporation", "Jones, Mary - Globex", "Ann", "Brown, Brown - Initech", "Umbrella Ltd", "berg, peter van der", "Garcia, Carlos - Acme Corporation"}))
+        Assert.That(Field_Values("FileAs"), [Is].EqualTo({"Smith, John Paul - Acme Corporation", "Jones, Mary - Globex", "Ann", "Brown - Initech", "Umbrella Ltd", "berg, peter van der", "Garcia, Carlos - Acme Corporation"}))
         Layout.Text = "Company"
         Click("ChangeFileAs")
         Assert.That(Field_Values("FileAs")(2), [Is].EqualTo("Ann"))

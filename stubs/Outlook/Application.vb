@@ -20,6 +20,7 @@ Namespace Microsoft.Office.Interop.Outlook
 
     Public Enum OlObjectClass
         olContact = 40
+        olDistributionList = 69
     End Enum
 
     Public Enum OlPane

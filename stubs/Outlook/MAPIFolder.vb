@@ -1,4 +1,5 @@
-' Stand-in for Outlook (Microsoft.Office.Interop.Outlook): a folder of the XML store and its items.
+' Stand-in for Outlook (Microsoft.Office.Interop.Outlook): a folder of the XML store and its items,
+' the contacts and the distribution lists that a contact folder holds beside them.
 Namespace Microsoft.Office.Interop.Outlook
 
     Public Class MAPIFolder
@@ -13,7 +14,7 @@ Namespace Microsoft.Office.Interop.Outlook
             EntryID = Folder_Element.@EntryID
             StoreID = Folder_Element.@StoreID
             DefaultMessageClass = Folder_Element.@DefaultMessageClass
-            Items = New Items(From Contact_Element In Folder_Element.Elements("Contact") Select New ContactItem(Outlook_Application, Contact_Element))
+            Items = New Items(From Item_Element In Folder_Element.Elements() Select If(Item_Element.Name = "DistList", New DistListItem(), CObj(New ContactItem(Outlook_Application, Item_Element))))
         End Sub
     End Class
 
@@ -21,10 +22,10 @@ Namespace Microsoft.Office.Interop.Outlook
     Public Class Items
         Implements IEnumerable
 
-        Private ReadOnly Folder_Items As List(Of ContactItem)
+        Private ReadOnly Folder_Items As List(Of Object)
 
-        Friend Sub New(ByVal Contacts As IEnumerable(Of ContactItem))
-            Folder_Items = Contacts.ToList()
+        Friend Sub New(ByVal Folder_Contents As IEnumerable(Of Object))
+            Folder_Items = Folder_Contents.ToList()
         End Sub
 
         Public ReadOnly Property Count As Integer
@@ -40,6 +41,11 @@ Namespace Microsoft.Office.Interop.Outlook
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return Folder_Items.GetEnumerator()
         End Function
+    End Class
+
+    ''' <summary>A distribution list: of its members the program reads only its class.</summary>
+    Public Class DistListItem
+        Public ReadOnly Property [Class] As OlObjectClass = OlObjectClass.olDistributionList
     End Class
 
 End Namespace
