@@ -29,6 +29,7 @@ Partial Public Class frmMain
         ' objFolder is a late-bound Object, so the lower-case display call below is resolved only
         ' at run time.
         Dim objFolder As Object
+        Dim oPickedFolder As Microsoft.Office.Interop.Outlook.MAPIFolder
         Dim str1 As String = ""
         Dim str2 As String
         Dim strURL As String = ""
@@ -53,24 +54,26 @@ Partial Public Class frmMain
         gOutlookApplication.ActiveExplorer.Display()
         gOutlookApplication.ActiveExplorer.ShowPane(Microsoft.Office.Interop.Outlook.OlPane.olFolderList, True)
         ' PickFolder returns Nothing when the user cancels the dialog, which ends the routine at
-        ' the check below without clearing any list.
-        gOutlookFolder = gOutlookNamespace.PickFolder
+        ' the check below without clearing any list. The pick replaces gOutlookFolder only once it
+        ' passes both checks, so the folder whose fields are listed stays the one processed.
+        oPickedFolder = gOutlookNamespace.PickFolder
         ' The Outlook calls above bring Outlook's windows forward, so the form is reactivated and
         ' DoEvents lets it repaint before the slow field listing starts.
         Me.Activate()
         Me.Show()
         Application.DoEvents()
-        If gOutlookFolder Is Nothing = True Then
+        If oPickedFolder Is Nothing = True Then
             Exit Sub
         End If
         ' Only a folder whose DefaultMessageClass is exactly "IPM.Contact" passes; a mail or
         ' calendar folder gets the message and an early exit with the old lists intact.
-        If gOutlookFolder.DefaultMessageClass = "IPM.Contact" Then
+        If oPickedFolder.DefaultMessageClass = "IPM.Contact" Then
 
         Else
             MsgBox("Choose a Contact Folder Store")
             Exit Sub
         End If
+        gOutlookFolder = oPickedFolder
 
         ' The text boxes take the new folder before listing starts, but the registry is written
         ' only after listing succeeds.

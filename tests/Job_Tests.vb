@@ -107,10 +107,6 @@ Public Class Job_Tests
         Type_Into("txtPasteData", "Chess")
         Click("Button2")
         Assert.That(Field_Values("Hobby"), Has.All.EqualTo("Chess"))
-        Answers.Enqueue("Cancel")
-        Click("Button1")
-        Click("Button2")
-        Assert.That(Messages, Has.Some.StartsWith("Error OucPA on pasting into field on contact. . Description: "))
     End Sub
 
     <Test>

@@ -46,6 +46,15 @@ Public Class Rule_Tests
         Assert.That(Messages.Last(), [Is].EqualTo("Choose a Contact Folder Store"))
         Assert.That(Find(Of TextBox)("txtFolderName").Text, [Is].Empty)
         Assert.That(Settings_Value("FolderName"), [Is].Null)
+        Answers.Enqueue("Contacts")
+        Click("Button1")
+        Pick("ListStandardFields", "JobTitle")
+        Answers.Enqueue("Inbox")
+        Click("Button1")
+        Answers.Enqueue("Cancel")
+        Click("Button1")
+        Click("ClearFields")
+        Assert.That(Field_Values("JobTitle"), Has.All.Empty)
     End Sub
 
     <Test>
