@@ -191,10 +191,9 @@ ErrorHandler:
                     ' get the source field
                     varSourceFieldContent = MyUserProperty.Value
                     If bolOnlyToEmpty Then
-                        varDestinationFieldContent = OutlookProcessingRoutines.Get_Outlook_Standard_Field(txtDestinationField.Text, varItem)
-                        ' For example, a destination holding "Smith" has length 5 and is left
-                        ' alone, while an empty one receives the source value.
-                        If Len(varDestinationFieldContent) > 0 Then
+                        ' For example, a destination holding "Smith" is left alone, while an empty
+                        ' one receives the source value.
+                        If Is_Standard_Field_Empty(varItem, txtDestinationField.Text) = False Then
                             GoTo SkipItem
                         Else
                             ' The parentheses turn the argument into an expression, so even a
@@ -536,11 +535,11 @@ ErrorHandler:
                     End If
                 End If
             Else
-                ' The emptiness test reads the standard field through Get_Outlook_Standard_Field,
+                ' The emptiness test reads the standard field through Is_Standard_Field_Empty,
                 ' so only contacts whose field is empty receive the pasted text.
                 If bolPasteEmpty Then
                     strModuleName = "OucPA.10003"
-                    If Len(Get_Outlook_Standard_Field(strSourceFieldName, varItem)) = 0 Then
+                    If Is_Standard_Field_Empty(varItem, strSourceFieldName) Then
                         strModuleName = "OucPA.10004"
                         ' Reads the text boxes directly, which hold the same values saved in the
                         ' locals above.

@@ -89,7 +89,7 @@ Public Class Rule_Tests
     End Sub
 
     <Test>
-    Public Sub Copy_Into_Empty_Dates_And_Gender()
+    Public Sub Copy_And_Paste_Into_Empty_Dates_And_Gender()
         Change_Store(Sub(Folder)
                          Folder.Elements("Contact")(0).Add(<Gender>1</Gender>)
                          Folder.Elements("Contact")(1).Add(<Anniversary>2001-06-30 00:00:00</Anniversary>, <User1>2</User1>)
@@ -100,9 +100,15 @@ Public Class Rule_Tests
             Pick("ListViewDestinationField", Source_And_Destination(1))
             Click("CopyField")
         Next
-        Assert.That(Field_Values("Birthday").Take(2), [Is].EqualTo({"1970-05-17 00:00:00", "2001-06-30 00:00:00"}))
+        Pick("ListUserDefinedFields", "Score")
+        Pick("ListViewDestinationField", "Gender")
+        Click("CopyField")
+        Pick("ListStandardFields", "Birthday")
+        Type_Into("txtPasteData", "2030-01-01")
+        Click("Button2")
+        Assert.That(Field_Values("Birthday").Take(3), [Is].EqualTo({"1970-05-17 00:00:00", "2001-06-30 00:00:00", "2030-01-01 00:00:00"}))
         Assert.That(Field_Values("Anniversary").Take(2), [Is].EqualTo({"1970-05-17 00:00:00", "2001-06-30 00:00:00"}))
-        Assert.That(Field_Values("Gender").Take(3), [Is].EqualTo({"1", "2", "0"}))
+        Assert.That(Field_Values("Gender").Take(4), [Is].EqualTo({"1", "2", "0", "99"}))
     End Sub
 
     <Test>
