@@ -238,8 +238,8 @@ ErrorHandler:
             If bolEvaluateStepAction Or bolTemporary_License Then
                 Decrease_And_Check_Eval_Counter()
                 intCounterAnswer = MsgBox("The contact: " & varItem.FullName & " was processed." & vbCrLf & "This message is only displayed if you are evaluating the product or you are step processing." & vbCrLf & "Do you want to continue?", MsgBoxStyle.YesNo)
-                ' 7 is the value of MsgBoxResult.No, which ends the loop.
-                If intCounterAnswer = 7 Then GoTo ExitSub
+                ' No ends the loop.
+                If intCounterAnswer = MsgBoxResult.No Then GoTo ExitSub
             End If ' end of processing record prompt
 SkipItem:
             ' With 50 contacts, after the third one reached the panel reads "3 of 50".
@@ -439,8 +439,7 @@ ErrorHandler:
             ' uncounted against the licence.
             If bolEvaluateStepAction Or bolTemporary_License Then
                 intCounterAnswer = MsgBox("The contact: " & varItem.FullName & " was processed." & vbCrLf & "This message is only displayed if you are evaluating the product or you are step processing." & vbCrLf & "Do you want to continue?", MsgBoxStyle.YesNo)
-                ' 7 is the value of MsgBoxResult.No.
-                If intCounterAnswer = 7 Then GoTo ExitSub
+                If intCounterAnswer = MsgBoxResult.No Then GoTo ExitSub
             End If
             If bolTemporary_License Then Decrease_And_Check_Eval_Counter()
         Next varItem
@@ -556,7 +555,7 @@ ErrorHandler:
             ' Only contacts that were not skipped reach the prompt.
             If bolEvaluateStepAction Or bolTemporary_License Then
                 intCounterAnswer = MsgBox("The contact: " & varItem.FullName & " was processed." & vbCrLf & "This message is only displayed if you are evaluating the product or you are step processing." & vbCrLf & "Do you want to continue?", MsgBoxStyle.YesNo)
-                If intCounterAnswer = 7 Then GoTo ExitSub
+                If intCounterAnswer = MsgBoxResult.No Then GoTo ExitSub
             End If
             ' The counter is lowered after the prompt, so answering No leaves this contact
             ' uncounted.

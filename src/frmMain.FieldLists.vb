@@ -332,10 +332,9 @@ AnalyzeAndListUserDefinedFieldsError:
             Exit Sub
         End If
         Dim iReply As Integer
-        ' Style 4 is vbYesNo, so the box offers only Yes and No.
-        iReply = MsgBox("All the contents in the field " & Me.txtFieldSelectedMain.Text & " will be cleared for ALL items in the folder " & Me.txtFolderName.Text & vbCrLf & "THIS ACTION IS IRREVERSIBLE ONCE STARTED!" & vbCrLf & "Do you want to continue?", 4)
-        ' 7 is vbNo. The only other answer, Yes (6), goes on to the clear.
-        If iReply = 7 Then
+        iReply = MsgBox("All the contents in the field " & Me.txtFieldSelectedMain.Text & " will be cleared for ALL items in the folder " & Me.txtFolderName.Text & vbCrLf & "THIS ACTION IS IRREVERSIBLE ONCE STARTED!" & vbCrLf & "Do you want to continue?", MsgBoxStyle.YesNo)
+        ' The only other answer, Yes, goes on to the clear.
+        If iReply = MsgBoxResult.No Then
             Exit Sub
         End If
         ' The name and the "N" or "Y" flag are read from the text boxes at click time, so they

@@ -61,9 +61,8 @@ Partial Public Class frmMain
 
         End If
 
-        ' Style 4 shows Yes and No buttons, and 7 is the No result.
-        wMsg = MsgBox("The User field " & txtFieldSelectedMain.Text & " will be Renamed to " & txtNewUserFieldName.Text & " for all Contacts in " & txtFolderName.Text & vbCrLf & "THIS ACTION IS IRREVERSIBLE ONCE STARTED!" & vbCrLf & "Do you want to continue?", 4)
-        If wMsg = 7 Then
+        wMsg = MsgBox("The User field " & txtFieldSelectedMain.Text & " will be Renamed to " & txtNewUserFieldName.Text & " for all Contacts in " & txtFolderName.Text & vbCrLf & "THIS ACTION IS IRREVERSIBLE ONCE STARTED!" & vbCrLf & "Do you want to continue?", MsgBoxStyle.YesNo)
+        If wMsg = MsgBoxResult.No Then
             Exit Sub
         End If
 
@@ -224,11 +223,11 @@ lblSkip:
             'This code will only execute when the evaluation is active or if step processing is active.
             If bolStepProcess Or bolTemporary_License Then
                 ' In step or evaluation mode, every contact calls Decrease_And_Check_Eval_Counter
-                ' before the prompt, and answering No (7) jumps to ExitProc so the remaining
+                ' before the prompt, and answering No jumps to ExitProc so the remaining
                 ' contacts are left unchanged.
                 Decrease_And_Check_Eval_Counter()
-                iMsg = MsgBox("The contact: " & objCurrentItem.FullName & " was processed." & vbCrLf & "This message is only displayed if you are evaluating the product or you are step processing." & vbCrLf & "Do you want to continue?", 4)
-                If iMsg = 7 Then GoTo ExitProc
+                iMsg = MsgBox("The contact: " & objCurrentItem.FullName & " was processed." & vbCrLf & "This message is only displayed if you are evaluating the product or you are step processing." & vbCrLf & "Do you want to continue?", MsgBoxStyle.YesNo)
+                If iMsg = MsgBoxResult.No Then GoTo ExitProc
             End If
             StatusBar1.Panels(1).Text = "Changing case for " & iCounter & " of " & iCounterMax
 
@@ -368,10 +367,10 @@ ReturnToSender:
         'Set replace if find is empty
         '******************************************
         bolReplaceNullString = False
-        ' An empty find text asks with style 3 (Yes, No and Cancel), and only Yes continues, which
-        ' switches the run to filling empty fields with the replace text.
+        ' An empty find text asks Yes, No or Cancel, and only Yes continues, which switches the run
+        ' to filling empty fields with the replace text.
         If txtFindString.Text.Length = 0 Then
-            iMsg = MsgBox("This is a Null find and replace operation. " & vbCrLf & "The field will be replace when it is empty." & vbCrLf & "Do you want to continue?", 3)
+            iMsg = MsgBox("This is a Null find and replace operation. " & vbCrLf & "The field will be replace when it is empty." & vbCrLf & "Do you want to continue?", MsgBoxStyle.YesNoCancel)
             If iMsg = MsgBoxResult.No Or iMsg = MsgBoxResult.Cancel Then
                 Exit Sub
             Else
@@ -483,8 +482,8 @@ lblSkip1:
                 ' Same per-contact pause as in the case change; answering No ends the loop at the
                 ' current contact.
                 Decrease_And_Check_Eval_Counter()
-                iMsg = MsgBox("The contact: " & objCurrentItem.FullName & " was processed." & vbCrLf & "This message is only displayed if you are evaluating the product or you are step processing." & vbCrLf & "Do you want to continue?", 4)
-                If iMsg = 7 Then GoTo ExitProc
+                iMsg = MsgBox("The contact: " & objCurrentItem.FullName & " was processed." & vbCrLf & "This message is only displayed if you are evaluating the product or you are step processing." & vbCrLf & "Do you want to continue?", MsgBoxStyle.YesNo)
+                If iMsg = MsgBoxResult.No Then GoTo ExitProc
             End If
             StatusBar1.Panels(1).Text = "Find/Replace for " & iCounter & " of " & iCounterMax
         Next
