@@ -192,7 +192,6 @@ Registry_Error:
     ''' </summary>
     Public Function Get_Application_Registry_Data(ByRef Data_Number As Integer) As String
 
-        Dim lngRegType As Integer
         Dim lngRootKey As Integer
         lngRootKey = HKEY_CURRENT_USER
 
@@ -224,7 +223,6 @@ Registry_Error:
     ''' </summary>
     Public Sub Set_Registry_Data(ByRef Data_Number As Integer, ByRef strData As String)
 
-        Dim lngRegType As Integer
         Dim lngRootKey As Integer
         lngRootKey = HKEY_CURRENT_USER
 
@@ -257,7 +255,6 @@ Registry_Error:
     Public Function Get_Activities_Data(ByRef Activity_Name As Object) As Short
         '-- Function retrieves any values stored in the registry
 
-        Dim lngRegType As Integer
         Dim lngRootKey As Integer
         lngRootKey = HKEY_CURRENT_USER
 
@@ -313,7 +310,6 @@ Registry_Error:
         '-- Code to write to the registry settings
 
         '-- We can now enter in our data
-        Dim lngRegType As Integer
         Dim lngRootKey As Integer
         lngRootKey = HKEY_CURRENT_USER
 

@@ -1,8 +1,6 @@
 Option Strict Off
 Option Explicit On 
 Imports Microsoft.Office.Interop.Outlook
-Imports Data_Fields_Manager_For_Outlook.Outlook_Diagnostics_Disable
-Imports Data_Fields_Manager_For_Outlook.SpecialFolders
 
 Imports System.Data.OleDb
 Partial Public Class frmMain
