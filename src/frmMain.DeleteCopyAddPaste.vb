@@ -81,7 +81,7 @@ ErrorHandler:
         ' Description: Procedure used to copy the data from one field to anotherin all the contacts of the folder.
         '------------------------------------------------------------------------------------------------------
         Dim intItem As Integer, bolOnlyToEmpty As Boolean, varItem As Object
-        Dim varDestinationFieldContent As Object, varSourceFieldContent As Object
+        Dim varSourceFieldContent As Object
         Dim intOperation As Integer
         Dim bolEvaluateStepAction As Boolean
         Dim intCounterAnswer As Integer
@@ -141,10 +141,8 @@ ErrorHandler:
                         ' destination already has data is skipped.
                         If Is_Standard_Field_Empty(varItem, txtDestinationField.Text) = False Then GoTo SkipItem
                     End If
-                    ' Reads the source standard field of this contact, despite the variable's
-                    ' name.
-                    varDestinationFieldContent = OutlookProcessingRoutines.Get_Outlook_Standard_Field(txtFieldSelectedMain.Text, varItem)
-                    Set_Outlook_Field(txtDestinationField.Text, varDestinationFieldContent, varItem)
+                    varSourceFieldContent = OutlookProcessingRoutines.Get_Outlook_Standard_Field(txtFieldSelectedMain.Text, varItem)
+                    Set_Outlook_Field(txtDestinationField.Text, varSourceFieldContent, varItem)
                 Case 1
                     ' Get the userProperties
                     MyUserProperties = varItem.UserProperties
@@ -152,14 +150,14 @@ ErrorHandler:
                         MyDestinationProperty = MyUserProperties.Find(txtDestinationField.Text)
                     End If
                     ' get the source field
-                    varDestinationFieldContent = OutlookProcessingRoutines.Get_Outlook_Standard_Field(txtFieldSelectedMain.Text, varItem)
+                    varSourceFieldContent = OutlookProcessingRoutines.Get_Outlook_Standard_Field(txtFieldSelectedMain.Text, varItem)
                     ' A destination property that does not exist yet is created as text and always
                     ' filled; the only-to-empty rule applies only to a property that already
                     ' exists.
                     If MyDestinationProperty Is Nothing Then
                         ' Add user defined property to package
                         MyDestinationProperty = MyUserProperties.Add(txtDestinationField.Text, Microsoft.Office.Interop.Outlook.OlUserPropertyType.olText)
-                        MyDestinationProperty.Value = varDestinationFieldContent
+                        MyDestinationProperty.Value = varSourceFieldContent
                     Else
                         If bolOnlyToEmpty Then
                             ' Len gives 0 for an empty or Nothing value, so only a value with
@@ -167,10 +165,10 @@ ErrorHandler:
                             If Len(MyDestinationProperty.Value) > 0 Then
                                 GoTo SkipItem
                             Else
-                                MyDestinationProperty.Value = varDestinationFieldContent
+                                MyDestinationProperty.Value = varSourceFieldContent
                             End If
                         Else
-                            MyDestinationProperty.Value = varDestinationFieldContent
+                            MyDestinationProperty.Value = varSourceFieldContent
                         End If
                     End If
                     ' The user property change is kept only after the contact is saved.

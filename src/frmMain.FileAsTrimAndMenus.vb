@@ -72,7 +72,6 @@ Partial Public Class frmMain
         Dim strTempLastName As String ' temp holder for last name
         Dim strTempFirstName As String ' temp holder for the first name
         Dim strTempRemainder As String
-        Dim strTempConversationTopic As String ' temp holder for the last name used with the remainder
 
 
         ' Items are late-bound Objects, so each field read and write below is resolved at run
@@ -90,9 +89,6 @@ Partial Public Class frmMain
             ' Trim only removes the outer spaces.
             strTempFullName = Get_Outlook_Standard_Field("FirstName", objTempContactItem) & " " & Get_Outlook_Standard_Field("MiddleName", objTempContactItem) & " " & Get_Outlook_Standard_Field("LastName", objTempContactItem)
             strTempFullName = Trim(strTempFullName)
-            ' strTempConversationTopic holds the LastName value; the Remainder layouts put it
-            ' first.
-            strTempConversationTopic = Get_Outlook_Standard_Field("LastName", objTempContactItem)
             ' Get_Remainder drops the last word of the full name, so "John Paul Smith" yields
             ' "John Paul". A full name that is the last name alone leaves no remainder.
             If strTempFullName = strTempLastName Then strTempRemainder = "" Else strTempRemainder = Get_Remainder(strTempFullName)
@@ -208,7 +204,7 @@ Partial Public Class frmMain
                     If Len(strTempCompany) = 0 Then
                         'no company name
                         If Len(strTempFirstName) <> 0 And Len(strTempLastName) <> 0 Then
-                            strFileAs = strTempLastName.ToString & ", " & strTempFirstName.ToString.ToString
+                            strFileAs = strTempLastName.ToString & ", " & strTempFirstName.ToString
                         ElseIf Len(strTempLastName) <> 0 Then
                             strFileAs = strTempLastName.ToString 'set the file as field to just the last name, no comma
                         Else
@@ -234,18 +230,18 @@ Partial Public Class frmMain
                     strResultCodeTest = "40232c1"
                     If Len(strTempCompany) = 0 Then
                         'no company name
-                        If Len(strTempConversationTopic) <> 0 And Len(strTempRemainder) <> 0 Then
-                            strFileAs = strTempConversationTopic.ToString & ", " & strTempRemainder.ToString
-                        ElseIf Len(strTempConversationTopic) <> 0 Then
-                            strFileAs = strTempConversationTopic.ToString
+                        If Len(strTempLastName) <> 0 And Len(strTempRemainder) <> 0 Then
+                            strFileAs = strTempLastName.ToString & ", " & strTempRemainder.ToString
+                        ElseIf Len(strTempLastName) <> 0 Then
+                            strFileAs = strTempLastName.ToString
 
                         Else
                             strFileAs = strTempRemainder.ToString
                         End If
-                    ElseIf Len(strTempConversationTopic) <> 0 And Len(strTempRemainder) <> 0 Then
-                        strFileAs = strTempConversationTopic.ToString & ", " & strTempRemainder.ToString & " (" & strTempCompany.ToString & ")"
-                    ElseIf Len(strTempConversationTopic) <> 0 Then
-                        strFileAs = strTempConversationTopic.ToString & " (" & strTempCompany.ToString & ")"
+                    ElseIf Len(strTempLastName) <> 0 And Len(strTempRemainder) <> 0 Then
+                        strFileAs = strTempLastName.ToString & ", " & strTempRemainder.ToString & " (" & strTempCompany.ToString & ")"
+                    ElseIf Len(strTempLastName) <> 0 Then
+                        strFileAs = strTempLastName.ToString & " (" & strTempCompany.ToString & ")"
                     ElseIf Len(strTempRemainder) <> 0 Then
                         strFileAs = strTempRemainder.ToString & " (" & strTempCompany.ToString & ")"
                     Else
@@ -258,18 +254,18 @@ Partial Public Class frmMain
                     strResultCodeTest = "40232c"
                     If Len(strTempCompany) = 0 Then
                         'no company name
-                        If Len(strTempConversationTopic) <> 0 And Len(strTempRemainder) <> 0 Then
-                            strFileAs = strTempConversationTopic.ToString & ", " & strTempRemainder.ToString
-                        ElseIf Len(strTempConversationTopic) <> 0 Then
-                            strFileAs = strTempConversationTopic.ToString
+                        If Len(strTempLastName) <> 0 And Len(strTempRemainder) <> 0 Then
+                            strFileAs = strTempLastName.ToString & ", " & strTempRemainder.ToString
+                        ElseIf Len(strTempLastName) <> 0 Then
+                            strFileAs = strTempLastName.ToString
 
                         Else
                             strFileAs = strTempRemainder.ToString
                         End If
-                    ElseIf Len(strTempConversationTopic) <> 0 And Len(strTempRemainder) <> 0 Then
-                        strFileAs = strTempConversationTopic.ToString & ", " & strTempRemainder.ToString & " - " & strTempCompany.ToString
-                    ElseIf Len(strTempConversationTopic) <> 0 Then
-                        strFileAs = strTempConversationTopic.ToString & " - " & strTempCompany.ToString
+                    ElseIf Len(strTempLastName) <> 0 And Len(strTempRemainder) <> 0 Then
+                        strFileAs = strTempLastName.ToString & ", " & strTempRemainder.ToString & " - " & strTempCompany.ToString
+                    ElseIf Len(strTempLastName) <> 0 Then
+                        strFileAs = strTempLastName.ToString & " - " & strTempCompany.ToString
                     ElseIf Len(strTempRemainder) <> 0 Then
                         strFileAs = strTempRemainder.ToString & " - " & strTempCompany.ToString
                     Else
@@ -281,18 +277,18 @@ Partial Public Class frmMain
                     strResultCodeTest = "40232c5"
                     If Len(strTempCompany) = 0 Then
                         'no company name
-                        If Len(strTempConversationTopic) <> 0 And Len(strTempRemainder) <> 0 Then
-                            strFileAs = strTempConversationTopic.ToString & ", " & strTempRemainder.ToString
-                        ElseIf Len(strTempConversationTopic) <> 0 Then
-                            strFileAs = strTempConversationTopic.ToString
+                        If Len(strTempLastName) <> 0 And Len(strTempRemainder) <> 0 Then
+                            strFileAs = strTempLastName.ToString & ", " & strTempRemainder.ToString
+                        ElseIf Len(strTempLastName) <> 0 Then
+                            strFileAs = strTempLastName.ToString
 
                         Else
                             strFileAs = strTempRemainder.ToString
                         End If
-                    ElseIf Len(strTempConversationTopic) <> 0 And Len(strTempRemainder) <> 0 Then
-                        strFileAs = strTempConversationTopic.ToString & ", " & strTempRemainder.ToString & " " & strTempCompany.ToString
-                    ElseIf Len(strTempConversationTopic) <> 0 Then
-                        strFileAs = strTempConversationTopic.ToString & " " & strTempCompany.ToString
+                    ElseIf Len(strTempLastName) <> 0 And Len(strTempRemainder) <> 0 Then
+                        strFileAs = strTempLastName.ToString & ", " & strTempRemainder.ToString & " " & strTempCompany.ToString
+                    ElseIf Len(strTempLastName) <> 0 Then
+                        strFileAs = strTempLastName.ToString & " " & strTempCompany.ToString
                     ElseIf Len(strTempRemainder) <> 0 Then
                         strFileAs = strTempRemainder.ToString & " " & strTempCompany.ToString
                     Else
@@ -383,7 +379,7 @@ ErrorRoutine:
     ''' </summary>
     Function Get_Remainder(ByVal strName As String) As String
         'Passes the full name of the contact and then returns everything before the last name.
-        Dim FirstSpace As Long 'holder for the last space location
+        Dim LastSpace As Long 'holder for the last space location
         Dim mystring As String 'holdver for string
 
         mystring = Trim(strName)
@@ -393,18 +389,18 @@ ErrorRoutine:
         End If
         'Search backwards for the last space - if none then there is no last name
 
-        FirstSpace = Len(mystring)
+        LastSpace = Len(mystring)
 
         ' Mid is 1-based, so reaching 0 means no space was found.
-        Do While FirstSpace > 0
-            If Mid(mystring, FirstSpace, 1) = " " Then
+        Do While LastSpace > 0
+            If Mid(mystring, LastSpace, 1) = " " Then
                 Exit Do
             End If
-            FirstSpace = FirstSpace - 1
+            LastSpace = LastSpace - 1
         Loop
 
-        If FirstSpace > 0 Then
-            Get_Remainder = Trim(Microsoft.VisualBasic.Left(mystring, FirstSpace))
+        If LastSpace > 0 Then
+            Get_Remainder = Trim(Microsoft.VisualBasic.Left(mystring, LastSpace))
         Else
             Get_Remainder = mystring
         End If
