@@ -134,10 +134,10 @@ Module OutlookProcessingRoutines
 		' handler, which returns the string "Err" instead of raising to the caller.
 		On Error GoTo ErrorGetStandardOutlookField
 		
-		Dim bolRedemptionContactaUsed As Boolean
+		Dim bolRedemptionContactUsed As Boolean
 		
         ' default to false
-		bolRedemptionContactaUsed = False
+		bolRedemptionContactUsed = False
 		
 		' The match is an exact, case-sensitive string comparison under the default Option Compare
 		' Binary. For example, "firstname" does not match "FirstName" and falls through to Case
@@ -161,7 +161,7 @@ Module OutlookProcessingRoutines
 			' those branches repeats the same three steps, so a change to one usually belongs in
 			' all seven.
 			Case "Body"
-				bolRedemptionContactaUsed = True
+				bolRedemptionContactUsed = True
 				' The helper is created lazily on first use and then kept in the global across
 				' calls, and its usage counter restarts at 0 whenever a new one is made.
 				If Redemption_Contact Is Nothing Then
@@ -224,7 +224,7 @@ Module OutlookProcessingRoutines
 			Case "Department"
 				Get_Outlook_Standard_Field = OutlookContactItem.Department
 			Case "Email1Address"
-				bolRedemptionContactaUsed = True
+				bolRedemptionContactUsed = True
 				If Redemption_Contact Is Nothing Then
 					Redemption_Contact = CreateObject("evsaLio341.evsaLio34ContactItem")
 					Redemption_Usage_Counter = 0
@@ -237,7 +237,7 @@ Module OutlookProcessingRoutines
 				Redemption_Contact.Item = OutlookContactItem
 				Get_Outlook_Standard_Field = Redemption_Contact.Email1Address
 			Case "Email2Address"
-				bolRedemptionContactaUsed = True
+				bolRedemptionContactUsed = True
 				If Redemption_Contact Is Nothing Then
 					Redemption_Contact = CreateObject("evsaLio341.evsaLio34ContactItem")
 					Redemption_Usage_Counter = 0
@@ -250,7 +250,7 @@ Module OutlookProcessingRoutines
 				Redemption_Contact.Item = OutlookContactItem
 				Get_Outlook_Standard_Field = Redemption_Contact.Email2Address
 			Case "Email3Address"
-				bolRedemptionContactaUsed = True
+				bolRedemptionContactUsed = True
 				If Redemption_Contact Is Nothing Then
 					Redemption_Contact = CreateObject("evsaLio341.evsaLio34ContactItem")
 					Redemption_Usage_Counter = 0
@@ -283,7 +283,7 @@ Module OutlookProcessingRoutines
 			Case "FTPSite"
 				Get_Outlook_Standard_Field = OutlookContactItem.FTPSite
 			Case "FullName"
-				bolRedemptionContactaUsed = True
+				bolRedemptionContactUsed = True
 				If Redemption_Contact Is Nothing Then
 					Redemption_Contact = CreateObject("evsaLio341.evsaLio34ContactItem")
 					Redemption_Usage_Counter = 0
@@ -364,7 +364,7 @@ Module OutlookProcessingRoutines
 			Case "MobileTelephoneNumber"
 				Get_Outlook_Standard_Field = OutlookContactItem.MobileTelephoneNumber
 			Case "NetMeetingAlias"
-				bolRedemptionContactaUsed = True
+				bolRedemptionContactUsed = True
 				If Redemption_Contact Is Nothing Then
 					Redemption_Contact = CreateObject("evsaLio341.evsaLio34ContactItem")
 					Redemption_Usage_Counter = 0
@@ -415,7 +415,7 @@ Module OutlookProcessingRoutines
 			Case "RadioTelephoneNumber"
 				Get_Outlook_Standard_Field = OutlookContactItem.RadioTelephoneNumber
 			Case "ReferredBy"
-				bolRedemptionContactaUsed = True
+				bolRedemptionContactUsed = True
 				If Redemption_Contact Is Nothing Then
 					Redemption_Contact = CreateObject("evsaLio341.evsaLio34ContactItem")
 					Redemption_Usage_Counter = 0

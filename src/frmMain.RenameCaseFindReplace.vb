@@ -132,7 +132,6 @@ ProcError:
     Private Sub ProcessCase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProcessCase.Click
         Dim iCounter As Integer
         Dim iCounterMax As Integer
-        Dim objOutlookField As Object
         Dim strOutlookField As String
         Dim bolStepProcess As Boolean
         Dim strUserProperty As String
@@ -200,9 +199,8 @@ ProcError:
                 End If
             Else
                 ' Standard fields are read through the helper and converted to String by the
-                ' assignment on the next line.
-                objOutlookField = Get_Outlook_Standard_Field(txtFieldSelectedMain.Text, objCurrentItem)
-                strOutlookField = objOutlookField
+                ' assignment.
+                strOutlookField = Get_Outlook_Standard_Field(txtFieldSelectedMain.Text, objCurrentItem)
 
                 'Process Case
                 Select Case ComboCaseOperation.SelectedIndex

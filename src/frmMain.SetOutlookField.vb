@@ -21,13 +21,12 @@ Partial Public Class frmMain
     ''' </summary>
     Public Function Set_Outlook_Field(ByVal strOutlookField As String, ByVal strFieldValue As Object, ByRef OutlookContactItem As Object) As Boolean
 
-        ' Every failure from here on jumps to err_Renamed instead of reaching the caller,
-        ' including a late-bound property the contact does not have or rejects.
-        On Error GoTo err_Renamed
+        ' Every failure from here on jumps to Set_Outlook_Field_Error instead of reaching the
+        ' caller, including a late-bound property the contact does not have or rejects.
+        On Error GoTo Set_Outlook_Field_Error
         ' Starts False so plain property writes are saved on the contact itself; only the Body and
         ' e-mail branches set it to True.
         Dim blnUseRedemption As Boolean = False
-        Dim dDateValue As Date
 
         Select Case strOutlookField
             ' Most branches pass the value straight to the property of the same name. Conversion
@@ -54,8 +53,7 @@ Partial Public Class frmMain
                     ' Same rule as Anniversary: unparseable text leaves Birthday untouched, while
                     ' a blank value writes dNoneDate.
                     If IsDate(strFieldValue) Then
-                        dDateValue = CDate(strFieldValue)
-                        OutlookContactItem.Birthday = dDateValue
+                        OutlookContactItem.Birthday = CDate(strFieldValue)
                     End If
                 End If
             Case "Body"
@@ -251,9 +249,9 @@ Partial Public Class frmMain
         ' Turns the handler off before the normal exit, so execution falls through to the exit
         ' label as a plain return.
         On Error GoTo 0
-exit_Renamed:
+Set_Outlook_Field_Exit:
         Exit Function
-err_Renamed:
+Set_Outlook_Field_Error:
         ' The flag picks whose FullName names the contact in the message, matching the object that
         ' was being written when the error occurred.
         If blnUseRedemption = True And Not (Redemption_Contact Is Nothing) Then
@@ -261,8 +259,8 @@ err_Renamed:
         Else
             MsgBox("Error on Set_Outlook_Field. Contact: " & OutlookContactItem.FullName & " error: " & Err.Description)
         End If
-        ' Resume clears the error state and leaves through exit_Renamed, so the caller never sees
-        ' an exception from this function.
-        Resume exit_Renamed
+        ' Resume clears the error state and leaves through Set_Outlook_Field_Exit, so the caller
+        ' never sees an exception from this function.
+        Resume Set_Outlook_Field_Exit
     End Function
 End Class
