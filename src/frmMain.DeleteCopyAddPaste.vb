@@ -463,7 +463,7 @@ ErrorHandler:
         Dim intItem As Integer, varItem As Object
         Dim intCounterAnswer As Integer
         Dim strModuleName As String, strSourceFieldName As String
-        Dim strPastedData As String, bolPasteEmpty As Boolean, bolCopyEmpty As Object
+        Dim strPastedData As String, bolPasteEmpty As Boolean
         Dim bolEvaluateStepAction As Boolean
         Dim MyUserProperty As Outlook.UserProperty, MyUserProperties As Outlook.UserProperties
         Dim intTotal As Integer
@@ -490,7 +490,6 @@ ErrorHandler:
         strSourceFieldName = txtFieldSelectedMain.Text ' ** Assign field into pasting to
         strPastedData = txtPasteData.Text ' ** Assign data to paste
         bolPasteEmpty = chkPasteOnlyToEmpty.Checked ' ** Only copy if contact is empty
-        bolCopyEmpty = chkCopyOnlyToEmpty.Checked ' ** If pasting into empty contact only
         gOutlookItemsInFolder = gOutlookFolder.Items
         intTotal = gOutlookFolder.Items.Count
         intItem = 0

@@ -26,14 +26,10 @@ Partial Public Class frmMain
 
         On Error GoTo Button1_Click_Error
 
-        ' objFolder is a late-bound Object, so the lower-case display call below is resolved only
-        ' at run time.
-        Dim objFolder As Object
+        ' objActiveWindow is a late-bound Object, so the lower-case display call below is resolved
+        ' only at run time.
+        Dim objActiveWindow As Object
         Dim oPickedFolder As Microsoft.Office.Interop.Outlook.MAPIFolder
-        Dim str1 As String = ""
-        Dim str2 As String
-        Dim strURL As String = ""
-        str2 = ""
 
         StatusBar1.Panels(0).Text = "Starting Outlook"
 
@@ -48,8 +44,8 @@ Partial Public Class frmMain
         ' any folder icon switches the current explorer to that folder, 
         ' therefore the active explorers argument works with drag and drop
 
-        objFolder = gOutlookApplication.ActiveWindow
-        If objFolder Is Nothing = False Then objFolder.display
+        objActiveWindow = gOutlookApplication.ActiveWindow
+        If objActiveWindow Is Nothing = False Then objActiveWindow.display
         StatusBar1.Panels(0).Text = "If the Outlook Folders do not show, click on the Outlook Icon."
         gOutlookApplication.ActiveExplorer.Display()
         gOutlookApplication.ActiveExplorer.ShowPane(Microsoft.Office.Interop.Outlook.OlPane.olFolderList, True)
