@@ -16,10 +16,6 @@ Imports System.Security.Permissions
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
-#End Region
-
     ''' <summary>
     ''' Rewrites the FileAs field of every item in the current folder from its company, first,
     ''' middle and last names, in the layout named by ComboFileContactAs.Text. Nothing is written

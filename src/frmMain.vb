@@ -127,7 +127,7 @@ Partial Public Class frmMain
     ''' </summary>
     Dim Current_Destination_Field As ListViewItem 'Variable to hold the destination field info
     'Time related variables
-    Dim dNoneDate As DateTime = CDate("#1/1/4501#")
+    Dim dNoneDate As DateTime = #1/1/4501#
 #End Region
 
 End Class
