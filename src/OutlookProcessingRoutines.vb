@@ -201,8 +201,6 @@ Module OutlookProcessingRoutines
 				Get_Outlook_Standard_Field = OutlookContactItem.BusinessHomePage
 			Case "BusinessTelephoneNumber"
 				Get_Outlook_Standard_Field = OutlookContactItem.BusinessTelephoneNumber
-			Case "Business2TelephoneNumber"
-				Get_Outlook_Standard_Field = OutlookContactItem.Business2TelephoneNumber
 			Case "CallbackTelephoneNumber"
 				Get_Outlook_Standard_Field = OutlookContactItem.CallbackTelephoneNumber
 			Case "CarTelephoneNumber"

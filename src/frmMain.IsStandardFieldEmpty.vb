@@ -152,12 +152,6 @@ Partial Public Class frmMain
                 Else
                     Is_Standard_Field_Empty = True
                 End If
-            Case "Business2TelephoneNumber"
-                If Len(OutlookContactItem.Business2TelephoneNumber) > 0 Then
-                    Is_Standard_Field_Empty = False
-                Else
-                    Is_Standard_Field_Empty = True
-                End If
             Case "CallbackTelephoneNumber"
                 If Len(OutlookContactItem.CallbackTelephoneNumber) > 0 Then
                     Is_Standard_Field_Empty = False

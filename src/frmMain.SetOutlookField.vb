@@ -101,7 +101,6 @@ Partial Public Class frmMain
             Case "BusinessFaxNumber" : OutlookContactItem.BusinessFaxNumber = strFieldValue
             Case "BusinessHomePage" : OutlookContactItem.BusinessHomePage = strFieldValue
             Case "BusinessTelephoneNumber" : OutlookContactItem.BusinessTelephoneNumber = strFieldValue
-            Case "Business2TelephoneNumber" : OutlookContactItem.Business2TelephoneNumber = strFieldValue
             Case "CallbackTelephoneNumber" : OutlookContactItem.CallbackTelephoneNumber = strFieldValue
             Case "CarTelephoneNumber" : OutlookContactItem.CarTelephoneNumber = strFieldValue
             Case "Categories" : OutlookContactItem.Categories = strFieldValue

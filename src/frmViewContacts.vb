@@ -126,10 +126,6 @@ Error_Processing:
 
         ' Shows position over total, e.g. 3/10 after moving on from the second of ten contacts.
         StatusBar1.Panels(0).Text = iCurrentContactIndex & "/" & oContactItems.Count
-
-        Exit Sub
-        Resume Exit_Processing
-Exit_Processing:
     End Sub
 
     Private Sub ListStandard_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListStandard.SelectedIndexChanged
@@ -188,10 +184,6 @@ Exit_Processing:
         End If
 
         StatusBar1.Panels(0).Text = iCurrentContactIndex & "/" & oContactItems.Count
-
-        Exit Sub
-        Resume Exit_Processing
-Exit_Processing:
     End Sub
 
     Private Sub frmViewContacts_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
