@@ -587,8 +587,8 @@ ExitRoutine:
 
     Private Sub MenuItem17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem17.Click
         ' A new validation window is created on every click, so several can be open at once.
-        Dim frmEmailValidTest As New frmEmailValidation
-        frmEmailValidTest.Show()
+        Dim frmEmailValidationScreen As New frmEmailValidation
+        frmEmailValidationScreen.Show()
     End Sub
 
     Private Sub MenuItem23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem23.Click

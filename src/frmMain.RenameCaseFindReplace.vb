@@ -300,8 +300,8 @@ ReturnToSender:
     ''' Lowercases the whole text, then uppercases only the first character; for example "mcDONALD"
     ''' becomes "Mcdonald", and empty text is returned as it is.
     ''' </summary>
-    Public Shared Function Capitalize_First(ByVal m As Object) As String
-        Dim str As String = m.ToString()
+    Public Shared Function Capitalize_First(ByVal strToCapitalize As Object) As String
+        Dim str As String = strToCapitalize.ToString()
         str = LCase(str)
         If str.Length = 0 Then
             Return (str)
