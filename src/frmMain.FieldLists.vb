@@ -177,7 +177,7 @@ AddOutlookFieldError:
                 ' resets it so one failure does not make later checks skip good items. An item
                 ' whose UserProperties cannot be read is passed over.
                 On Error Resume Next
-                oUserProperties = CType(itmItem.UserProperties, UserProperties)
+                oUserProperties = itmItem.UserProperties
                 If Err.Number <> 0 Then
                     Err.Clear()
                 Else
